@@ -151,6 +151,37 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub Search_MissingFolder_FailsAndLeavesFormReadyForNextSearch()
+        org_jpg_Directory = Path.Combine(work, "gone") & "\"
+        Using form = ShownForm()
+            Assert.Throws(Of DirectoryNotFoundException)(Sub() form.Button3.PerformClick())
+            Assert.True(form.Enabled)
+            org_jpg_Directory = source & "\"
+            form.Button3.PerformClick()
+            Assert.Equal("4", form.Label3.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Rename_FailingFile_FailsAndLeavesFormReadyForNextRename()
+        org_jpg_Directory = source & "\"
+        new_jpg_Directory = destination & "\"
+        Using form = ShownForm()
+            File.Delete(strPath & "org_jpg_List.txt")
+            Assert.Throws(Of FileNotFoundException)(Sub() form.Button4.PerformClick())
+            Assert.True(form.Enabled)
+            form.Button3.PerformClick()
+            File.Move(Path.Combine(source, "P-ABCD_003.jpg"), Path.Combine(work, "P-ABCD_003.jpg"))
+            Assert.Throws(Of FileNotFoundException)(Sub() form.Button4.PerformClick())
+            Assert.True(form.Enabled)
+            Assert.Equal("", form.Label4.Text)
+            File.Move(Path.Combine(work, "P-ABCD_003.jpg"), Path.Combine(source, "P-ABCD_003.jpg"))
+            form.Button4.PerformClick()
+            Assert.Equal("リネーム完了", form.Label4.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChooseOption_CheckedOneIsBlue()
         Using form = ShownForm()
             form.RadioButton2.PerformClick()
