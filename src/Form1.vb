@@ -185,8 +185,8 @@ Public Class Form1
                         separator2(0) = "-"
                         Dim split2 As String() = call_org.Split(separator2, StringSplitOptions.None)
                         call_left = split2(0)
-                        ' Only the first two pieces around "-" are used. call_org_ below holds the
-                        ' longer one, and its length decides whether the name is changed.
+                        ' Only the first two pieces around "-" are used. The longer one goes into
+                        ' call_longer below, and its length decides whether the name is changed.
                         call_right = split2(1)
 
                         call_left_len = Len(call_left)
@@ -196,17 +196,17 @@ Public Class Form1
                         ' "P-ABCD" and "ABCD-P" become "ABCD  -P". When the lengths are equal, the
                         ' left piece stays first.
                         If call_left_len < call_right_len Then
-                            call_org_ = call_right
+                            call_longer = call_right
 
                             call_right = Strings.Left(call_right & Space(6), 6)
                             call_new = call_right & "-" & call_left
                         ElseIf call_left_len > call_right_len Then
-                            call_org_ = call_left
+                            call_longer = call_left
 
                             call_left = Strings.Left(call_left & Space(6), 6)
                             call_new = call_left & "-" & call_right
                         ElseIf call_left_len = call_right_len Then
-                            call_org_ = call_right
+                            call_longer = call_right
 
                             call_left = Strings.Left(call_left & Space(6), 6)
                             call_new = call_left & "-" & call_right
@@ -214,7 +214,7 @@ Public Class Form1
 
 
                         '----------------------------------------
-                        If Len(call_org_) < 6 Then
+                        If Len(call_longer) < 6 Then
                             ' This runs only when the longer piece is under six characters. Only the
                             ' callsign at the front of the name is replaced.
                             jpg_name_new = Replace(jpg_name_org, call_org, call_new, 1, 1)

@@ -18,6 +18,6 @@ Module Module1
     Public call_len, call_left_len, call_right_len As Integer
 
     Public tmp, tmp0, tmp1, tmp2, buf0 As String
-    Public call_org, call_org_, call_new, without_calls, call_left, call_right As String
+    Public call_org, call_longer, call_new, without_calls, call_left, call_right As String
     Public jpg_name_org, jpg_name_new As String
 End Module
