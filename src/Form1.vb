@@ -376,9 +376,6 @@ Public Class Form1
 
         Me.Enabled = False
         System.Windows.Forms.Application.DoEvents()
-        Dim f As New FolderBrowserDialog
-        Dim filt As String = ""
-        Dim str2 As String = ""
 
         'リネーム前 jpgファイル候補リスト作成
         fileName1 = strPath & "org_jpg_List.txt"
@@ -392,8 +389,7 @@ Public Class Form1
             Dim jpgList2 As String
             '--------------------------------------
             For Each jpgList2 In jpgList
-                str2 = jpgList2
-                PrintLine(fileNo1, str2)
+                PrintLine(fileNo1, jpgList2)
                 org_jpg_file_fp = org_jpg_file_fp + 1
             Next
 
