@@ -386,10 +386,10 @@ Public Class Form1
 
         Try
             Dim jpgList As String() = System.IO.Directory.GetFiles(org_jpg_Directory, "*.jpg")
-            Dim jpgList2 As String
+            Dim jpgFile As String
             '--------------------------------------
-            For Each jpgList2 In jpgList
-                PrintLine(fileNo1, jpgList2)
+            For Each jpgFile In jpgList
+                PrintLine(fileNo1, jpgFile)
                 org_jpg_file_fp = org_jpg_file_fp + 1
             Next
 
