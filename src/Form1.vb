@@ -435,7 +435,7 @@ Public Class Form1
             RadioButton2.ForeColor = Color.Blue
             RadioButton1.ForeColor = Color.Black
         Else
-            RadioButton2.ForeColor = Color.Blue
+            RadioButton1.ForeColor = Color.Blue
             RadioButton2.ForeColor = Color.Black
         End If
 
